@@ -74,17 +74,17 @@ Module func
 
             ls_dt_uloba.Columns.Add(dt_clm_uloba)
 
-            main.ds_uloba.AcceptChanges()
+            main.ds_belvalor.AcceptChanges()
 
             ' add table to dateset 
             ls_uloba_ds.Tables.Add(ls_dt_uloba)
 
             ' Only the schema is set here. The table is empty, and a new row gets capture False
             ' and the next id from 0 upward.
-            main.ds_uloba = ls_uloba_ds.Copy
+            main.ds_belvalor = ls_uloba_ds.Copy
 
         Catch ex As Exception
-            ' On error main.ds_uloba keeps its previous contents.
+            ' On error main.ds_belvalor keeps its previous contents.
             MsgBox(ex.Message)
         End Try
 
@@ -212,7 +212,7 @@ Public Class Run_alarm
             msg_title.Text = "vakt: m-k"
             Me.BackColor = Color.Violet
 
-            date_msg = main.ds_uloba.Tables("dt_lønn").Rows(flag_list(1))("date").ToString
+            date_msg = main.ds_belvalor.Tables("dt_lønn").Rows(flag_list(1))("date").ToString
 
             msg_date.Text = date_msg
 
@@ -224,10 +224,10 @@ Public Class Run_alarm
         If flag_list.Count = 1 Then
 
             'Note for single alarm
-            Dim s_vakt As String = main.ds_uloba.Tables("dt_lønn").Rows(flag_list(0))("vakt")
+            Dim s_vakt As String = main.ds_belvalor.Tables("dt_lønn").Rows(flag_list(0))("vakt")
 
             msg_title.Text = "vakt: " & s_vakt
-            date_msg = main.ds_uloba.Tables("dt_lønn").Rows(flag_list(0))("date")
+            date_msg = main.ds_belvalor.Tables("dt_lønn").Rows(flag_list(0))("date")
 
             msg_date.Text = date_msg
 
@@ -261,7 +261,7 @@ Public Class Run_alarm
 
             ' Flags are row positions in dt_lønn, not values of the id column, so they stay valid
             ' only while rows are not removed or reordered.
-            main.ds_uloba.Tables("dt_lønn").Rows(clear_flag(i))("capture") = True
+            main.ds_belvalor.Tables("dt_lønn").Rows(clear_flag(i))("capture") = True
 
         Next
 

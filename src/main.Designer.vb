@@ -329,7 +329,7 @@ Partial Class main
         Me.cal.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.cal.BorderColor = System.Drawing.Color.Transparent
         Me.cal.ContextMenuStrip = Me.cm
-        Me.cal.Culture = New System.Globalization.CultureInfo("no-NB")
+        Me.cal.Culture = New System.Globalization.CultureInfo("nb-NO")
         Me.cal.Cursor = System.Windows.Forms.Cursors.Hand
         Me.cal.FirstDayOfWeek = CType(2, Byte)
         Me.cal.Footer.Align = Pabo.Calendar.mcTextAlign.Center

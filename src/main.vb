@@ -15,6 +15,7 @@ Public Class main
         ' exits.
         If Process.GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(Process.GetCurrentProcess.MainModule.ModuleName)).Length > 1 Then
             Application.Exit()
+            Exit Sub
         End If
 
 
@@ -95,6 +96,7 @@ Public Class main
 
 
         'calender
+        cal.ActiveMonth.Year = Date.Now.Year
         cal.ActiveMonth.Month = Date.Now.Month
         Update_calendar()
         Update_Listview()
