@@ -408,7 +408,7 @@ Public Class main
                 For j = 0 To ds_belvalor.Tables("dt_lønn").Rows.Count - 1 Step 1
                     cell_date_2 = ds_belvalor.Tables("dt_lønn").Rows(j)("date")
 
-                    If cell_date_2.Month = My.Settings.current_m Then
+                    If cell_date_2.Month = My.Settings.current_m And cell_date_2.Year = cal.ActiveMonth.Year Then
 
                         slett_liste.Add(j)
 
@@ -434,6 +434,7 @@ Public Class main
 
         Update_Listview()
         Update_calendar()
+        Inntekt_prosess()
     End Sub
 
     Public Sub Update_Listview()
@@ -441,6 +442,7 @@ Public Class main
         Dim Rows_Lønn, inds As Integer
 
         Try
+            lv_info.Items.Clear()
             If ds_belvalor.Tables("dt_lønn").Rows.Count <> 0 Then
 
                 For cell_row = 0 To ds_belvalor.Tables("dt_lønn").Rows.Count - 1 Step 1
@@ -483,9 +485,7 @@ Public Class main
                 'Printing Lønn
                 Dim index_Lønn, index_Lønn_row As Integer
 
-                lv_info.Items.Clear()
-
-                For cell_row = 0 To dates_lønn_showing.Length - 1 Step 1
+                For cell_row = 0 To inds - 1 Step 1
 
                     index_Lønn = lønn_dictlistview.IndexOfKey(Liste_Lønn_Sort(cell_row))
 
