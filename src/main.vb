@@ -485,7 +485,8 @@ Public Class main
                 'Printing Lønn
                 Dim index_Lønn, index_Lønn_row As Integer
 
-                For cell_row = 0 To inds - 1 Step 1
+
+                For cell_row = 0 To dates_lønn_showing.Length - 1 Step 1
 
                     index_Lønn = lønn_dictlistview.IndexOfKey(Liste_Lønn_Sort(cell_row))
 
