@@ -120,16 +120,16 @@ Public Class main
 
         Dim h As Integer
 
-        ' An empty period box means 5 hours. CInt rounds a fractional entry to whole hours, so
-        ' "7,5" becomes 8 where comma is the decimal separator.
-        If String.IsNullOrEmpty(cm_period.Text) Then
-            h = 5
-        Else
-            h = CInt(cm_period.Text)
-        End If
-
-
         Try
+            ' An empty period box means 5 hours. CInt rounds a fractional entry to whole hours, so
+            ' "7,5" becomes 8 where comma is the decimal separator.
+            If String.IsNullOrEmpty(cm_period.Text) Then
+                h = 5
+            Else
+                h = CInt(cm_period.Text)
+            End If
+
+
             ' Only the first selected date is used. The calendar's selection mode allows one date.
             If cal.SelectedDates.Count <> 0 Then
                 Dim dr As DataRow = ds_belvalor.Tables("dt_lønn").NewRow()
@@ -160,14 +160,14 @@ Public Class main
 
         Dim h As Integer
 
-        If String.IsNullOrEmpty(cm_period.Text) Then
-            h = 5
-        Else
-            h = CInt(cm_period.Text)
-        End If
-
-
         Try
+            If String.IsNullOrEmpty(cm_period.Text) Then
+                h = 5
+            Else
+                h = CInt(cm_period.Text)
+            End If
+
+
             If cal.SelectedDates.Count <> 0 Then
                 Dim dr As DataRow = ds_belvalor.Tables("dt_lønn").NewRow()
                 dr.Item("date") = cal.SelectedDates.Item(0)
@@ -486,7 +486,8 @@ Public Class main
                 Dim index_Lønn, index_Lønn_row As Integer
 
 
-                For cell_row = 0 To dates_lønn_showing.Length - 1 Step 1
+                ' Only the inds filled entries are printed; an empty month leaves one unfilled slot.
+                For cell_row = 0 To inds - 1 Step 1
 
                     index_Lønn = lønn_dictlistview.IndexOfKey(Liste_Lønn_Sort(cell_row))
 
@@ -588,15 +589,16 @@ Public Class main
             If res = MsgBoxResult.Yes Then
                 If My.Settings.synkron Then
                     ' Reset drops the current tables and schema first. Without it, ReadXml would
-                    ' merge the backup into the rows already loaded instead of replacing them.
-                    ds_belvalor.Reset()
+                    ' merge the backup into the rows already loaded instead of replacing them. With
+                    ' no backup file the data stays, and ReadXml's error is shown.
+                    If info_b.Exists Then ds_belvalor.Reset()
                     ds_belvalor.ReadXml(My.Settings.link_synkron + "\" + "B_ds_belvalor.xml", XmlReadMode.ReadSchema)
                     Update_Listview()
                     Update_calendar()
                     Inntekt_prosess()
 
                 Else
-                    ds_belvalor.Reset()
+                    If info_b.Exists Then ds_belvalor.Reset()
                     ds_belvalor.ReadXml("B_ds_belvalor.xml", XmlReadMode.ReadSchema)
                     Update_Listview()
                     Update_calendar()

@@ -71,6 +71,11 @@ Public Class JobTests
                    f.cm_add_mv.PerformClick()
                    Assert.Equal({"Velg dato!"}, Ui.Shown)
                    Assert.Equal(2, Ui.Rows(f).Count)
+                   ' A lone comma passes the key filter; the add shows the conversion error.
+                   Ui.Add(f, Wed, "m", ",")
+                   Ui.Add(f, Wed, "k", ",")
+                   Assert.Equal(3, Ui.Shown.Count)
+                   Assert.Equal(2, Ui.Rows(f).Count)
                End Sub)
     End Sub
 
@@ -223,6 +228,13 @@ Public Class JobTests
                    f.cm_restore.PerformClick()
                    Assert.Equal({Wed}, Days(f))
                    Assert.Equal(1, f.lv_info.Items.Count)
+                   ' Sync on with restore still enabled: the sync folder holds no backup.
+                   MySettings.Default.link_synkron = Directory.CreateDirectory("sync").FullName
+                   f.cm_synkron_enable.PerformClick()
+                   Ui.Answers.Enqueue("Yes")
+                   f.cm_restore.PerformClick()
+                   Assert.Equal({Wed}, Days(f))
+                   Assert.StartsWith("Could not find file", Ui.Shown.Last())
                End Sub)
     End Sub
 
