@@ -8,14 +8,13 @@ Module func
         Try
 
             'Main data variable
-            Dim ls_uloba_ds As New Data.DataSet("lønn_data")
+            Dim ls_belvalor_ds As New Data.DataSet("lønn_data")
 
             'Table inside data variable
-            Dim ls_dt_uloba As New Data.DataTable("dt_lønn")
-            Dim dt_notifi As New Data.DataTable("dt_notifi")
+            Dim ls_dt_belvalor As New Data.DataTable("dt_lønn")
 
-            Dim dt_clm_uloba As New Data.DataColumn
-            With dt_clm_uloba
+            Dim dt_clm_belvalor As New Data.DataColumn
+            With dt_clm_belvalor
 
                 'opretter tabell kolonne 
                 .ColumnName = "date"
@@ -24,11 +23,11 @@ Module func
 
             End With
 
-            ls_dt_uloba.Columns.Add(dt_clm_uloba)
+            ls_dt_belvalor.Columns.Add(dt_clm_belvalor)
 
             'vakt type kolonne 
-            dt_clm_uloba = New Data.DataColumn
-            With dt_clm_uloba
+            dt_clm_belvalor = New Data.DataColumn
+            With dt_clm_belvalor
 
                 .ColumnName = "vakt"
                 .DataType = Type.GetType("System.String")
@@ -36,10 +35,10 @@ Module func
 
             End With
 
-            ls_dt_uloba.Columns.Add(dt_clm_uloba)
+            ls_dt_belvalor.Columns.Add(dt_clm_belvalor)
 
-            dt_clm_uloba = New Data.DataColumn
-            With dt_clm_uloba
+            dt_clm_belvalor = New Data.DataColumn
+            With dt_clm_belvalor
 
                 .ColumnName = "period"
                 .DataType = Type.GetType("System.Int32")
@@ -47,11 +46,11 @@ Module func
 
             End With
 
-            ls_dt_uloba.Columns.Add(dt_clm_uloba)
+            ls_dt_belvalor.Columns.Add(dt_clm_belvalor)
 
             'Id
-            dt_clm_uloba = New Data.DataColumn
-            With dt_clm_uloba
+            dt_clm_belvalor = New Data.DataColumn
+            With dt_clm_belvalor
 
                 .ColumnName = "id"
                 .DataType = Type.GetType("System.Int32")
@@ -60,10 +59,10 @@ Module func
 
             End With
 
-            ls_dt_uloba.Columns.Add(dt_clm_uloba)
+            ls_dt_belvalor.Columns.Add(dt_clm_belvalor)
 
-            dt_clm_uloba = New Data.DataColumn
-            With dt_clm_uloba
+            dt_clm_belvalor = New Data.DataColumn
+            With dt_clm_belvalor
 
                 .ColumnName = "capture"
                 .DataType = Type.GetType("System.Boolean")
@@ -72,16 +71,16 @@ Module func
 
             End With
 
-            ls_dt_uloba.Columns.Add(dt_clm_uloba)
+            ls_dt_belvalor.Columns.Add(dt_clm_belvalor)
 
             main.ds_belvalor.AcceptChanges()
 
             ' add table to dateset 
-            ls_uloba_ds.Tables.Add(ls_dt_uloba)
+            ls_belvalor_ds.Tables.Add(ls_dt_belvalor)
 
             ' Only the schema is set here. The table is empty, and a new row gets capture False
             ' and the next id from 0 upward.
-            main.ds_belvalor = ls_uloba_ds.Copy
+            main.ds_belvalor = ls_belvalor_ds.Copy
 
         Catch ex As Exception
             ' On error main.ds_belvalor keeps its previous contents.
