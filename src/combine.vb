@@ -154,7 +154,7 @@ Module func
         ' c stays -1 when the input is at or below the lowest income, or above the highest, so
         ' both cases return -1.
         If c <> -1 Then
-            skatt_referanse = CInt(skatt_tabell.Values(c))
+            skatt_referanse = skatt_tabell.Values(c)
         Else
             skatt_referanse = -1
         End If
@@ -211,7 +211,7 @@ Public Class Run_alarm
             msg_title.Text = "vakt: m-k"
             Me.BackColor = Color.Violet
 
-            date_msg = main.ds_belvalor.Tables("dt_lønn").Rows(flag_list(1))("date").ToString
+            date_msg = main.ds_belvalor.Tables("dt_lønn").Rows(flag_list(1))("date")
 
             msg_date.Text = date_msg
 

@@ -198,9 +198,6 @@ Public Class main
 
         Dim result_compare As Boolean
 
-        Dim color_cell As Color
-        Dim symbol_cell As String
-
         Dim checked_list As New List(Of Date)
 
         ' Removes every item and info entry before the rebuild, so deleted rows do not stay
@@ -233,19 +230,13 @@ Public Class main
                 ' Only the first row of a date decides the colour: green for "m", gray for "k".
                 If Not result_compare And vakt_cell = "m" Then
 
-                    color_cell = Color.LightGreen
-                    symbol_cell = "m"
-
-                    i.BackColor1 = color_cell
-                    i.Text = symbol_cell
+                    i.BackColor1 = Color.LightGreen
+                    i.Text = "m"
 
                 ElseIf Not result_compare And vakt_cell = "k" Then
 
-                    color_cell = Color.Gray
-                    symbol_cell = "k"
-
-                    i.BackColor1 = color_cell
-                    i.Text = symbol_cell
+                    i.BackColor1 = Color.Gray
+                    i.Text = "k"
 
                 End If
 
@@ -358,10 +349,6 @@ Public Class main
 
             Dim inntekt As Integer = Work_day + Kv_day + He_day
 
-            ' Eight values fill lv's eight columns in order: hours, evening hours, weekend hours,
-            ' %, gross, tax, net and month.
-            Dim list_item(7) As String
-
             Dim prosent As Integer
 
 
@@ -369,19 +356,14 @@ Public Class main
             ' hours gives 80 and 100 hours gives 67.
             prosent = work_day2 * 100 / 150
 
-            Dim PART_001 As String = work_day2.ToString
-            Dim PART_002 As String = s_kv.ToString
-            Dim PART_003 As String = s_he.ToString
-            Dim PART_004 As String = prosent.ToString
-            Dim PART_005 As String = inntekt.ToString
-            Dim PART_006 As String = func.Skatt_prosess(inntekt).ToString
-            ' Net pay is gross pay minus the value returned by Skatt_prosess for the same gross.
-            Dim PART_007 As String = (inntekt - func.Skatt_prosess(inntekt)).ToString
-            ' The month label comes from the saved setting written in Cal_MonthChanged, not from
-            ' the calendar itself.
-            Dim PART_008 As String = MonthName(Convert.ToInt32(My.Settings.current_m))
-
-            list_item = {PART_001, PART_002, PART_003, PART_004, PART_005, PART_006, PART_007, PART_008}
+            ' Eight values fill lv's eight columns in order: hours, evening hours, weekend hours,
+            ' %, gross, tax, net and month. Net pay is gross pay minus the value returned by
+            ' Skatt_prosess for the same gross. The month label comes from the saved setting
+            ' written in Cal_MonthChanged, not from the calendar itself.
+            Dim list_item As String() = {work_day2.ToString, s_kv.ToString, s_he.ToString, prosent.ToString, inntekt.ToString,
+                                         func.Skatt_prosess(inntekt).ToString,
+                                         (inntekt - func.Skatt_prosess(inntekt)).ToString,
+                                         MonthName(My.Settings.current_m)}
 
             Dim lvitem As New ListViewItem(list_item)
             lv.Items.Clear()
@@ -700,23 +682,13 @@ Public Class main
 
             Dim inntekt As Integer = Work_day + Kv_day + He_day
 
-            Dim list_item(7) As String
-
-
-            Dim PART_001 As String = work_day2.ToString
-            Dim PART_002 As String = s_kv.ToString
-            Dim PART_003 As String = s_he.ToString
-            Dim PART_004 As String = " - "
-            Dim PART_005 As String = inntekt.ToString
             ' Total uses a flat 17.2 % and rounds down. For example, 10000 gives tax 1720 and net
-            ' 8280.
-            Dim PART_006 As String = Math.Floor(inntekt * 17.2 / 100).ToString
-            Dim PART_007 As String = Math.Floor((inntekt - (inntekt * 17.2 / 100))).ToString
-            ' Max throws on an empty list, which is why Cm_total_Click only calls this when the
-            ' table has rows.
-            Dim PART_008 As String = "1 - " + liste_del.Max.ToString
-
-            list_item = {PART_001, PART_002, PART_003, PART_004, PART_005, PART_006, PART_007, PART_008}
+            ' 8280. Max throws on an empty list, which is why Cm_total_Click only calls this when
+            ' the table has rows.
+            Dim list_item As String() = {work_day2.ToString, s_kv.ToString, s_he.ToString, " - ", inntekt.ToString,
+                                         Math.Floor(inntekt * 17.2 / 100).ToString,
+                                         Math.Floor(inntekt - inntekt * 17.2 / 100).ToString,
+                                         "1 - " + liste_del.Max.ToString}
 
             Dim lvitem As New ListViewItem(list_item)
             lv.Items.Clear()
@@ -757,7 +729,6 @@ Public Class main
 
             For i = 0 To ds_belvalor.Tables("dt_lønn").Rows.Count - 1 Step 1
                 dates = ds_belvalor.Tables("dt_lønn").Rows(i)("date") ' date
-                Dim id As Integer = ds_belvalor.Tables("dt_lønn").Rows(i)("id") ' id
                 capture = ds_belvalor.Tables("dt_lønn").Rows(i)("capture") ' capture
                 ' Keeps only rows dated after this moment whose capture flag is still false. The
                 ' row index is kept as the key for the alarm form.
