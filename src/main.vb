@@ -8,7 +8,7 @@ Public Class main
     Public ds_belvalor As New DataSet
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' Counts processes with this module's name. If another copy is already running, this one
@@ -428,8 +428,8 @@ Public Class main
             If ds_belvalor.Tables("dt_lønn").Rows.Count <> 0 Then
 
                 For cell_row = 0 To ds_belvalor.Tables("dt_lønn").Rows.Count - 1 Step 1
-                    Dim DateTimePicker2_Date_cell As Date = ds_belvalor.Tables("dt_lønn").Rows(cell_row)("date")
-                    If My.Settings.current_m = DateTimePicker2_Date_cell.Month And DateTimePicker2_Date_cell.Year = cal.ActiveMonth.Year Then
+                    Dim date_cell As Date = ds_belvalor.Tables("dt_lønn").Rows(cell_row)("date")
+                    If My.Settings.current_m = date_cell.Month And date_cell.Year = cal.ActiveMonth.Year Then
                         Rows_Lønn = Rows_Lønn + 1
                     End If
 
@@ -448,9 +448,9 @@ Public Class main
                 Dim lønn_dictlistview As New SortedList()
 
                 For cell_row = 0 To ds_belvalor.Tables("dt_lønn").Rows.Count - 1 Step 1
-                    Dim DateTimePicker2_Date_cell As Date = ds_belvalor.Tables("dt_lønn").Rows(cell_row)("date")
-                    If My.Settings.current_m = DateTimePicker2_Date_cell.Month And DateTimePicker2_Date_cell.Year = cal.ActiveMonth.Year Then
-                        dates_lønn_showing(inds) = DateTimePicker2_Date_cell
+                    Dim date_cell As Date = ds_belvalor.Tables("dt_lønn").Rows(cell_row)("date")
+                    If My.Settings.current_m = date_cell.Month And date_cell.Year = cal.ActiveMonth.Year Then
+                        dates_lønn_showing(inds) = date_cell
                         Liste_Lønn_Sort(inds) = ds_belvalor.Tables("dt_lønn").Rows(cell_row)("id")
                         ' Maps id to table row index. SortedList.Add throws on a repeated key, so
                         ' the ids of one month's rows must be unique.
@@ -720,7 +720,7 @@ Public Class main
         Dim dates As Date
         Dim capture As Boolean
         Dim dict_map As New SortedList(Of Integer, Date)
-        Dim clone As Date
+        Dim tomorrow As Date
         Dim index_list As New List(Of Integer)
         Dim show_notifi As Boolean
 
@@ -743,9 +743,9 @@ Public Class main
 
                 ' A row matches when its calendar date equals tomorrow's date. The time of day is
                 ' ignored.
-                clone = Date.Now.AddDays(1)
+                tomorrow = Date.Now.AddDays(1)
 
-                If dates.Year = clone.Year And dates.Month = clone.Month And dates.Day = clone.Day Then
+                If dates.Year = tomorrow.Year And dates.Month = tomorrow.Month And dates.Day = tomorrow.Day Then
                     index_list.Add(dict_map.Keys(i_s))
                     show_notifi = True
                 End If

@@ -46,7 +46,7 @@ Public Module Ui
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
-    ' The program's own form, shown, so that Form1_Load has run.
+    ' The program's own form, shown, so that Main_Load has run.
     Public Function Started(f As main) As main
         f.Show()
         Return f
